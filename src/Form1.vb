@@ -274,7 +274,7 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Renames the PC and sets the workgroup without touching adapter settings, then restarts.
+    ''' Renames the PC, sets the workgroup, switches the adapter to DHCP, then restarts.
     ''' </summary>
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Dim box As Double
@@ -312,6 +312,8 @@ Public Class Form1
                 objComputerSystem.InvokeMethod("JoinDomainOrWorkgroup", laArg)
             Next
 
+            Process.Start("netsh", "interface ip set address \""이더넷\"" dhcp")
+            Process.Start("netsh", "interface ip set dns name=\""이더넷\"" dhcp")
             MessageBox.Show("설정이 정상적으로 수정되었습니다." + vbNewLine + "확인을 누르면 컴퓨터가 바로 재부팅됩니다.")
         Catch ex As Exception
             MessageBox.Show("설정 수정에 오류가 생겼습니다." + vbNewLine + ex.Message + vbNewLine + ex.StackTrace)
