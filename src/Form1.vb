@@ -36,9 +36,12 @@ Public Class Form1
             processInfo.UseShellExecute = True
             processInfo.FileName = System.Reflection.Assembly.GetEntryAssembly().CodeBase
             ' "runas" with UseShellExecute asks for elevation, and Process.Start throws if the
-            ' user declines the prompt.
+            ' user declines the prompt; this instance then closes all the same.
             processInfo.Verb = "runas"
-            Process.Start(processInfo)
+            Try
+                Process.Start(processInfo)
+            Catch ex As System.ComponentModel.Win32Exception
+            End Try
             ' Application.Exit does not leave this handler, so the reads below still run in the
             ' non-elevated instance before it closes.
             Application.Exit()
@@ -62,12 +65,11 @@ Public Class Form1
         ni = NetworkInformation.LocalComputer
 
         ' Determine if machine is in a Workgroup/Domain, or if status is Unknown.
-        If (ni.Status = NetworkInformation.JoinStatus.Workgroup) Then
+        If (ni.Status = NetworkInformation.JoinStatus.Workgroup) Or (ni.Status = NetworkInformation.JoinStatus.Domain) Then
             'Places the name of the Workgroup or Domain in the TextBox.
             txtOldGroup.Text = ni.DomainName
         Else
-            ' This text is copied into txtNewGroup below, so it is sent as the workgroup name on
-            ' apply unless it is edited.
+            ' Only when WMI lists no computer, so there is none to join a workgroup on apply.
             txtOldGroup.Text = "You are not in a domain or workgroup"
         End If
 
@@ -75,7 +77,7 @@ Public Class Form1
         ' resubmitted unchanged.
         txtNewGroup.Text = txtOldGroup.Text
         txtNewName.Text = txtOldName.Text
-        ' This default stays only when no adapter below qualifies.
+        ' This default stays only when no adapter below qualifies or it has no DNS servers.
         txtnewdns.Text = "168.126.63.1"
 
         Dim objMC As New ManagementClass("Win32_NetworkAdapterConfiguration")
@@ -99,8 +101,10 @@ Public Class Form1
                     txtnewsub.Text = strSubnetMask.GetValue(0)
                     txtoldgate.Text = strDefaultGateway.GetValue(0)
                     txtnewgate.Text = strDefaultGateway.GetValue(0)
-                    txtolddns.Text = strDNSserver.GetValue(0)
-                    txtnewdns.Text = strDNSserver.GetValue(0)
+                    If Not strDNSserver Is Nothing Then
+                        txtolddns.Text = strDNSserver.GetValue(0)
+                        txtnewdns.Text = strDNSserver.GetValue(0)
+                    End If
                 End If
             End If
         Next
@@ -132,7 +136,8 @@ Public Class Form1
             Dim objNewName As New ManagementObject(objPath)
             Dim parameter(0) As Object
             parameter(0) = txtNewName.Text
-            objNewName.InvokeMethod("Rename", parameter)
+            ' A nonzero return value is the error code, such as for an invalid name.
+            If objNewName.InvokeMethod("Rename", parameter) <> 0 Then Throw New Exception("컴퓨터 이름을 바꾸지 못했습니다.")
 
             'Workgroup part
             Dim laArg(0 To 4) As String
@@ -150,7 +155,7 @@ Public Class Form1
                 ' FJoinOptions. With options 0 and no credentials, the machine joins a workgroup
                 ' rather than a domain.
                 laArg(4) = "0"
-                objComputerSystem.InvokeMethod("JoinDomainOrWorkgroup", laArg)
+                If objComputerSystem.InvokeMethod("JoinDomainOrWorkgroup", laArg) <> 0 Then Throw New Exception("작업 그룹을 바꾸지 못했습니다.")
             Next
 
             'IP part
@@ -263,8 +268,8 @@ Public Class Form1
 
             ' Only the interface with this exact name is switched. Process.Start does not wait, so
             ' the message below can appear before netsh finishes.
-            Process.Start("netsh", "interface ip set address \""이더넷\"" dhcp")
-            Process.Start("netsh", "interface ip set dns name=\""이더넷\"" dhcp")
+            Process.Start("netsh", "interface ip set address ""이더넷"" dhcp")
+            Process.Start("netsh", "interface ip set dns name=""이더넷"" dhcp")
             MessageBox.Show("설정이 정상적으로 수정되었습니다." + vbNewLine + "확인을 누르면 새로고침 됩니다.")
         Catch ex As Exception
             MessageBox.Show("설정 수정에 오류가 생겼습니다." + vbNewLine + ex.Message + vbNewLine + ex.StackTrace)
@@ -294,7 +299,7 @@ Public Class Form1
             Dim objNewName As New ManagementObject(objPath)
             Dim parameter(0) As Object
             parameter(0) = txtNewName.Text
-            objNewName.InvokeMethod("Rename", parameter)
+            If objNewName.InvokeMethod("Rename", parameter) <> 0 Then Throw New Exception("컴퓨터 이름을 바꾸지 못했습니다.")
 
             'Workgroup part
             Dim laArg(0 To 4) As String
@@ -309,11 +314,11 @@ Public Class Form1
                 laArg(2) = ""
                 laArg(3) = ""
                 laArg(4) = "0"
-                objComputerSystem.InvokeMethod("JoinDomainOrWorkgroup", laArg)
+                If objComputerSystem.InvokeMethod("JoinDomainOrWorkgroup", laArg) <> 0 Then Throw New Exception("작업 그룹을 바꾸지 못했습니다.")
             Next
 
-            Process.Start("netsh", "interface ip set address \""이더넷\"" dhcp")
-            Process.Start("netsh", "interface ip set dns name=\""이더넷\"" dhcp")
+            Process.Start("netsh", "interface ip set address ""이더넷"" dhcp")
+            Process.Start("netsh", "interface ip set dns name=""이더넷"" dhcp")
             MessageBox.Show("설정이 정상적으로 수정되었습니다." + vbNewLine + "확인을 누르면 컴퓨터가 바로 재부팅됩니다.")
         Catch ex As Exception
             MessageBox.Show("설정 수정에 오류가 생겼습니다." + vbNewLine + ex.Message + vbNewLine + ex.StackTrace)
@@ -324,15 +329,19 @@ Public Class Form1
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
         ' The first six lines of com_set.txt fill name, workgroup, IP, subnet, gateway and DNS in
-        ' that order. A missing file or fewer than six lines throws, and there is no handler here.
+        ' that order. A missing file or fewer than six lines is told in a message.
         Dim sFileName As String = Application.StartupPath & "\com_set.txt"
-        Dim arrLines As String() = System.IO.File.ReadAllLines(sFileName)
-        txtNewName.Text = arrLines(0)
-        txtNewGroup.Text = arrLines(1)
-        txtNewIp.Text = arrLines(2)
-        txtnewsub.Text = arrLines(3)
-        txtnewgate.Text = arrLines(4)
-        txtnewdns.Text = arrLines(5)
+        Try
+            Dim arrLines As String() = System.IO.File.ReadAllLines(sFileName)
+            txtNewName.Text = arrLines(0)
+            txtNewGroup.Text = arrLines(1)
+            txtNewIp.Text = arrLines(2)
+            txtnewsub.Text = arrLines(3)
+            txtnewgate.Text = arrLines(4)
+            txtnewdns.Text = arrLines(5)
+        Catch ex As Exception
+            MessageBox.Show("com_set.txt 파일을 읽지 못했습니다." + vbNewLine + ex.Message)
+        End Try
     End Sub
 
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click

@@ -49,6 +49,9 @@ IPSubnet=255.255.0.0
         Dim failure As ExceptionDispatchInfo = Nothing
         Dim ui As New Thread(Sub()
                                  Try
+                                     ' Mono's X11 layer fails on the cursor of a window that opens under the
+                                     ' pointer and then closes every form, so the pointer stays in a corner.
+                                     Cursor.Position = Screen.PrimaryScreen.Bounds.Size - New Drawing.Size(1, 1)
                                      form = New Form1()
                                      form.Show()
                                      steps()
@@ -108,11 +111,12 @@ IPSubnet=255.255.0.0
     End Sub
 
     <Fact>
-    Public Sub StartInADomainShowsNoWorkgroup()
-        WithForm(Computer.Replace("PartOfDomain=False", "PartOfDomain=True").Replace("Domain=W", "Domain=CORP") & Adapters,
+    Public Sub StartShowsTheDomainAndAnAdapterWithNoDnsServers()
+        WithForm(Computer.Replace("PartOfDomain=False", "PartOfDomain=True").Replace("Domain=W", "Domain=CORP") & Adapters.Replace("DNSServerSearchOrder=192.0.2.53", ""),
             Sub()
-                Assert.Equal("You are not in a domain or workgroup", form.txtOldGroup.Text)
-                Assert.Equal("You are not in a domain or workgroup", form.txtNewGroup.Text)
+                Assert.Equal({"CORP", "CORP"}, {form.txtOldGroup.Text, form.txtNewGroup.Text})
+                Assert.Equal({"192.0.2.1", "168.126.63.1"}, {form.txtoldgate.Text, form.txtnewdns.Text})
+                Assert.False(form.IsDisposed)
             End Sub)
     End Sub
 
@@ -178,6 +182,17 @@ IPSubnet=255.255.0.0
 
         Assert.Equal("W", Instances("Win32_ComputerSystem")(0)("Workgroup"))
         Assert.Empty(CallsWhenThere(1))
+
+        ' A space makes the name invalid, so Rename returns an error code.
+        WithForm(Computer & Adapters,
+            Sub()
+                form.txtNewName.Text = "PC 2"
+                form.txtNewGroup.Text = "SALES"
+                Click(form.Button1, DialogResult.Yes)
+            End Sub)
+
+        Assert.Equal("W", Instances("Win32_ComputerSystem")(0)("Workgroup"))
+        Assert.Empty(CallsWhenThere(1))
     End Sub
 
     <Fact>
@@ -186,8 +201,8 @@ IPSubnet=255.255.0.0
             Sub() Assert.Throws(Of NotSupportedException)(Sub() Click(form.Button3, DialogResult.Yes)))
 
         Dim calls = CallsWhenThere(2)
-        Assert.Contains("netsh interface ip set address ""이더넷"" dhcp", calls)
-        Assert.Contains("netsh interface ip set dns name=""이더넷"" dhcp", calls)
+        Assert.Contains("netsh interface ip set address 이더넷 dhcp", calls)
+        Assert.Contains("netsh interface ip set dns name=이더넷 dhcp", calls)
     End Sub
 
     <Fact>
@@ -204,8 +219,8 @@ IPSubnet=255.255.0.0
         Assert.Equal("SALES", pc("Workgroup"))
         Dim calls = CallsWhenThere(3)
         Assert.Contains("ShutDown /r /t 00", calls)
-        Assert.Contains("netsh interface ip set address ""이더넷"" dhcp", calls)
-        Assert.Contains("netsh interface ip set dns name=""이더넷"" dhcp", calls)
+        Assert.Contains("netsh interface ip set address 이더넷 dhcp", calls)
+        Assert.Contains("netsh interface ip set dns name=이더넷 dhcp", calls)
     End Sub
 
     <Fact>

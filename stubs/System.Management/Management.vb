@@ -60,8 +60,11 @@ Public Class ManagementObject
     Public Function InvokeMethod(methodName As String, args As Object()) As Object
         Select Case methodName
             Case "Rename"
+                ' A computer name takes letters, digits and hyphens (else ERROR_INVALID_COMPUTERNAME).
+                Dim name = CStr(args(0))
+                If name = "" OrElse Not name.All(Function(c) Char.IsLetterOrDigit(c) OrElse c = "-"c) Then Return 1210UI
                 ' As on Windows, Name stays until the restart.
-                Me("PendingName") = args(0)
+                Me("PendingName") = name
             Case "JoinDomainOrWorkgroup"
                 ' Joining a domain needs its controller, and none can be reached from here.
                 If (CInt(args(4)) And 1) <> 0 Then Return 1355UI
