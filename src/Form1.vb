@@ -199,8 +199,8 @@ Public Class Form1
             MessageBox.Show("설정 수정에 오류가 생겼습니다." + vbNewLine + ex.Message + vbNewLine + ex.StackTrace)
             Exit Sub
         End Try
-        ' This is reached only when every WMI call above returned without throwing, because the
-        ' Catch exits first. /t 00 restarts with no delay, and the new name applies only after
+        ' This is reached only when no WMI call above threw and Rename and the join returned 0,
+        ' because the Catch exits first. /t 00 restarts with no delay, and the new name applies only after
         ' this restart.
         Process.Start("ShutDown", "/r /t 00")
     End Sub
