@@ -200,8 +200,8 @@ Public Class Form1
             Exit Sub
         End Try
         ' This is reached only when no WMI call above threw and Rename and the join returned 0,
-        ' because the Catch exits first. /t 00 restarts with no delay, and the new name applies only after
-        ' this restart.
+        ' because the Catch exits first. /t 00 restarts with no delay, and the new name applies
+        ' only after this restart.
         Process.Start("ShutDown", "/r /t 00")
     End Sub
 
