@@ -116,13 +116,12 @@ Public Class Form1
     ''' then restarts.
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        Dim box As Double
+        Dim box As MsgBoxResult
         box = MsgBox("컴퓨터의 정보를 변경하려면 예를 누르고 조금 기다리세요." & vbNewLine &
                 "(예를 누르면 수정 후 컴퓨터가 바로 재부팅되니 유의하세요.)", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "설정 변경")
 
         Try
-            ' 7 is MsgBoxResult.No, so only an explicit No cancels.
-            If box = 7 Then Exit Sub
+            If box = MsgBoxResult.No Then Exit Sub
 
             'Computer name part
             Dim objPath As New ManagementPath()
@@ -210,11 +209,11 @@ Public Class Form1
     ''' the PC.
     ''' </summary>
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
-        Dim box As Double
+        Dim box As MsgBoxResult
         box = MsgBox("컴퓨터의 정보를 변경하려면 예를 누르고 조금 기다리세요.", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "설정 변경")
 
         Try
-            If box = 7 Then Exit Sub
+            If box = MsgBoxResult.No Then Exit Sub
 
             'IP part
             Dim IPAddress As String = txtNewIp.Text
@@ -260,11 +259,11 @@ Public Class Form1
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
-        Dim box As Double
+        Dim box As MsgBoxResult
         box = MsgBox("컴퓨터의 정보를 변경하려면 예를 누르고 조금 기다리세요.", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "설정 변경")
 
         Try
-            If box = 7 Then Exit Sub
+            If box = MsgBoxResult.No Then Exit Sub
 
             ' Only the interface with this exact name is switched. Process.Start does not wait, so
             ' the message below can appear before netsh finishes.
@@ -282,12 +281,12 @@ Public Class Form1
     ''' Renames the PC, sets the workgroup, switches the adapter to DHCP, then restarts.
     ''' </summary>
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        Dim box As Double
+        Dim box As MsgBoxResult
         box = MsgBox("컴퓨터의 정보를 변경하려면 예를 누르고 조금 기다리세요." & vbNewLine &
                      "(예를 누르면 수정 후 컴퓨터가 바로 재부팅되니 유의하세요.)", MsgBoxStyle.Information + MsgBoxStyle.YesNo, "설정 변경")
 
         Try
-            If box = 7 Then Exit Sub
+            If box = MsgBoxResult.No Then Exit Sub
 
             'Computer name part
             Dim objPath As New ManagementPath()
