@@ -140,7 +140,6 @@ Public Class Form1
 
             'Workgroup part
             Dim laArg(0 To 4) As String
-            Dim laVal(0 To 2) As String
 
             Dim objComputerSystem As ManagementObject, objComputerSystems As ManagementObjectCollection
             Dim objClass As New ManagementClass("Win32_ComputerSystem")
@@ -302,7 +301,6 @@ Public Class Form1
 
             'Workgroup part
             Dim laArg(0 To 4) As String
-            Dim laVal(0 To 2) As String
 
             Dim objComputerSystem As ManagementObject, objComputerSystems As ManagementObjectCollection
             Dim objClass As New ManagementClass("Win32_ComputerSystem")
